@@ -1,0 +1,273 @@
+Imports System.IO
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    'Shared Comment Sign
+    Dim CSign As String
+    ''' <summary>
+    ''' Lowercased search term reused by Find Next.
+    ''' </summary>
+    Dim str As String
+    ''' <summary>
+    ''' Index where Find Next resumes searching.
+    ''' </summary>
+    Dim cou As Integer
+
+    'Shared Has Been Changed
+    Dim c As Boolean
+
+    'Shared Is Writing
+    Dim w As Boolean
+
+    'Shared FileName
+    Dim fnam As String
+
+    Dim see As Integer
+
+    <STAThread()> _
+    Shared Sub Main()
+        ' Windows Forms and the common dialogs need the STA thread.
+        Application.Run(New Form1)
+    End Sub
+
+
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
+        ' Buttons are dispatched by their Text, which must match the Case labels in DoCommand
+        ' exactly.
+        DoCommand(e.Button.Text)
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        DoCommand("Open File")
+    End Sub
+
+
+    ''' <summary>
+    ''' Runs one editor command by name. arg is only read by "Open File", as a path that skips the
+    ''' dialog.
+    ''' </summary>
+    Function DoCommand(ByVal CommandTE As String, Optional ByVal arg As String = "")
+        Select Case CommandTE
+            Case "New File"
+                If c = False Then
+                    TextBox1.Clear()
+                    Me.Text = "Ini Files Manager"
+                    SBP2.Text = "File Type: Empty"
+                Else
+                    Select Case MsgBox("Do you want to save your file?", MsgBoxStyle.YesNoCancel)
+                        Case MsgBoxResult.Yes
+                            DoCommand("Save File")
+                            ' c is only cleared if the save dialog was confirmed. Cancelling it
+                            ' leaves the text as it is.
+                            If c = False Then
+                                TextBox1.Clear()
+                                Me.Text = "Ini Files Manager"
+                                SBP2.Text = "File Type: Empty"
+                                Exit Select
+                            End If
+                        Case MsgBoxResult.No
+                            c = False
+                            TextBox1.Clear()
+                            Me.Text = "Ini Files Manager"
+                            SBP2.Text = "File Type: Empty"
+                    End Select
+                End If
+            Case "Open File"
+                If arg <> "" Then
+                    ' While w is True, TextChanged does not set c, so loading a file does not
+                    ' count as an edit.
+                    w = True
+                    Dim fn As String = arg
+                    Dim fin As New StreamReader(fn)
+                    TextBox1.Text = fin.ReadToEnd
+                    fin.Close()
+                    SBP2.Text = "File Type: " + System.IO.Path.GetExtension(fn)
+                    Me.Text = "Ini Files Manager - " + fn
+                    fnam = fn
+                    w = False
+                Else
+                    If Ofd1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        ' Same guard as above; it must be set before TextBox1.Text is assigned.
+                        w = True
+                        fnam = Ofd1.FileName
+                        Dim fin As New StreamReader(Ofd1.FileName)
+                        TextBox1.Text = fin.ReadToEnd
+                        fin.Close()
+                        SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Ofd1.FileName)
+                        Me.Text = "Ini Files Manager - " + Ofd1.FileName
+                        w = False
+                    End If
+                End If
+            Case "Save File"
+                ' Every save shows the dialog, pre-filled with the last opened or saved name.
+                Sfd1.FileName = fnam
+                If Sfd1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Dim i As Integer
+
+                    ' Output mode overwrites the file. PrintLine ends every line, including the
+                    ' last, with a line break.
+                    FileOpen(1, (Sfd1.FileName), OpenMode.Output)
+                    For i = 0 To TextBox1.Lines.Length - 1
+                        PrintLine(1, TextBox1.Lines(i))
+                    Next
+                    FileClose(1)
+
+                    Me.Text = "Ini Files Manager - " + Sfd1.FileName
+                    SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Sfd1.FileName)
+                    w = False
+                    c = False
+                End If
+            Case "Add Root"
+                Dim ert As String = InputBox("Insert a Root Name (without ""["" and ""]"")", "Insert Root")
+                If ert <> "" Then
+                    TextBox1.SelectedText = "[" + ert + "]" + vbCr
+                Else
+                    MsgBox("You must insert a String")
+                End If
+            Case "Add Value"
+                Dim ert As String = InputBox("Insert a Value Name", "Insert Value Name")
+                If ert <> "" Then
+                    Dim ety As String = InputBox("Insert Value", "Insert Value")
+                    TextBox1.SelectedText = ert + "=" + ety + vbCr
+                Else
+                    If MsgBox("Do you want to insert only a value?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+                        TextBox1.SelectedText = InputBox("Insert Value", "Insert Value") + vbCr
+                    End If
+                End If
+            Case "Add Comment"
+                Dim ert As String = InputBox("Insert a Comment (Whithout: """ + CSign + """)", "Insert Comment")
+                ' InputBox returns "" on Cancel, so the sign alone is still inserted.
+                TextBox1.SelectedText = CSign + ert + vbCr
+            Case "Set Sign"
+                Dim ert As String = InputBox("Insert the Comment Sign", "Set Comment Sign")
+                If ert <> "" Then
+                    CSign = ert
+                    SBP3.Text = "Comm Sign: " + """" + CSign + """"
+                Else
+                    MsgBox("You must insert a sign")
+                End If
+            Case "Find"
+                Dim ert As String = InputBox("Insert text you want to find", "Find")
+                Dim bubs As String
+                Dim start As Integer
+                If ert <> "" Then
+                    str = ert.ToLower
+                    bubs = TextBox1.Text
+                    bubs = bubs.ToLower
+
+                    ' With nothing selected, IndexOf("") gives 0 and the search starts at the top.
+                    ' Otherwise this is the first occurrence of the selected text, not the caret
+                    ' position.
+                    see = TextBox1.Text.IndexOf(TextBox1.SelectedText)
+                    ' ToLower maps character by character, so indexes found in bubs line up with
+                    ' TextBox1.Text for the Select call.
+                    start = bubs.IndexOf(ert.ToLower, see)
+                    If start <> -1 Then
+                        TextBox1.Select(start, ert.Length)
+                        ' Find Next resumes one character past the start of this match. For
+                        ' example, a match at 10 makes the next search start at 11, so overlapping
+                        ' matches are found too.
+                        cou = start + 1
+                        ' Find Next is enabled only after a successful Find.
+                        MenuItem15.Enabled = True
+                    Else
+                        MsgBox("Cannot find: " + ert)
+                        MenuItem15.Enabled = False
+                    End If
+                End If
+            Case "Set Font"
+                If (FontDialog1.ShowDialog = Windows.Forms.DialogResult.OK) Then
+                    TextBox1.Font = FontDialog1.Font
+                End If
+        End Select
+
+    End Function
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        DoCommand("New File")
+    End Sub
+
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        DoCommand("Save File")
+    End Sub
+
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        Application.Exit()
+    End Sub
+
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+        DoCommand("Add Root")
+    End Sub
+
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
+        DoCommand("Add Value")
+    End Sub
+
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        DoCommand("Add Comment")
+    End Sub
+
+    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
+        DoCommand("Set Sign")
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Matches the ";" shown in SBP3 at startup.
+        CSign = ";"
+        Dim tta() As String = System.Environment.GetCommandLineArgs
+        ' Element 0 is the program path, so a length of 1 means no argument. Only the first
+        ' argument is used, and only if that file exists.
+        If tta.Length <> 1 Then
+            If System.IO.File.Exists(tta(1)) = True Then
+                DoCommand("Open File", tta(1))
+            End If
+        End If
+    End Sub
+
+    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
+        DoCommand("Find")
+    End Sub
+
+    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
+        Dim bubs As String
+        bubs = TextBox1.Text
+        bubs = bubs.ToLower
+        Try
+            ' When no further match exists, IndexOf gives -1 and Select throws. The catch then
+            ' falls back to the first occurrence of the current selection.
+            cou = bubs.IndexOf(str, cou)
+            TextBox1.Select(cou, str.Length)
+            cou = cou + 1
+        Catch
+            cou = TextBox1.Text.IndexOf(TextBox1.SelectedText)
+            TextBox1.Select(cou, str.Length)
+            cou = cou + 1
+        End Try
+    End Sub
+
+    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
+        DoCommand("Set Font")
+    End Sub
+
+
+    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        If w = False Then
+            If c = False Then
+                c = True
+            End If
+        End If
+    End Sub
+
+
+End Class
