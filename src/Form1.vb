@@ -131,7 +131,7 @@ Partial Public Class Form1
             Case "Add Root"
                 Dim ert As String = InputBox("Insert a Root Name (without ""["" and ""]"")", "Insert Root")
                 If ert <> "" Then
-                    TextBox1.SelectedText = "[" + ert + "]" + vbCr
+                    TextBox1.SelectedText = "[" + ert + "]" + vbLf
                 Else
                     MsgBox("You must insert a String")
                 End If
@@ -139,16 +139,16 @@ Partial Public Class Form1
                 Dim ert As String = InputBox("Insert a Value Name", "Insert Value Name")
                 If ert <> "" Then
                     Dim ety As String = InputBox("Insert Value", "Insert Value")
-                    TextBox1.SelectedText = ert + "=" + ety + vbCr
+                    TextBox1.SelectedText = ert + "=" + ety + vbLf
                 Else
                     If MsgBox("Do you want to insert only a value?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-                        TextBox1.SelectedText = InputBox("Insert Value", "Insert Value") + vbCr
+                        TextBox1.SelectedText = InputBox("Insert Value", "Insert Value") + vbLf
                     End If
                 End If
             Case "Add Comment"
                 Dim ert As String = InputBox("Insert a Comment (Whithout: """ + CSign + """)", "Insert Comment")
                 ' InputBox returns "" on Cancel, so the sign alone is still inserted.
-                TextBox1.SelectedText = CSign + ert + vbCr
+                TextBox1.SelectedText = CSign + ert + vbLf
             Case "Set Sign"
                 Dim ert As String = InputBox("Insert the Comment Sign", "Set Comment Sign")
                 If ert <> "" Then
