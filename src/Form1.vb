@@ -124,6 +124,7 @@ Partial Public Class Form1
                     FileClose(1)
 
                     Me.Text = "Ini Files Manager - " + Sfd1.FileName
+                    fnam = Sfd1.FileName
                     SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Sfd1.FileName)
                     w = False
                     c = False
