@@ -3,16 +3,14 @@ Friend Class Prompts
     Implements IDisposable
 
     ' Each answer is "Button" or "Button:text to type first", taken in order.
-    Private ReadOnly Answers As New Queue(Of String)
+    Private ReadOnly Answers As Queue(Of String)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
     Private ReadOnly Answered As New HashSet(Of Form)
     ' The prompt of each dialog that was shown, in order.
     Public ReadOnly Shown As New List(Of String)
 
     Public Sub New(ParamArray answers() As String)
-        For Each a In answers
-            Me.Answers.Enqueue(a)
-        Next
+        Me.Answers = New Queue(Of String)(answers)
         Ticker.Start()
     End Sub
 
