@@ -62,6 +62,7 @@ Partial Public Class Form1
             Case "New File"
                 If c = False Then
                     TextBox1.Clear()
+                    c = False
                     Me.Text = "Ini Files Manager"
                     SBP2.Text = "File Type: Empty"
                 Else
@@ -72,41 +73,44 @@ Partial Public Class Form1
                             ' leaves the text as it is.
                             If c = False Then
                                 TextBox1.Clear()
+                                c = False
                                 Me.Text = "Ini Files Manager"
                                 SBP2.Text = "File Type: Empty"
                                 Exit Select
                             End If
                         Case MsgBoxResult.No
-                            c = False
                             TextBox1.Clear()
+                            c = False
                             Me.Text = "Ini Files Manager"
                             SBP2.Text = "File Type: Empty"
                     End Select
                 End If
             Case "Open File"
                 If arg <> "" Then
+                    Dim fn As String = arg
+                    Dim fin As New StreamReader(fn)
                     ' While w is True, TextChanged does not set c, so loading a file does not
                     ' count as an edit.
                     w = True
-                    Dim fn As String = arg
-                    Dim fin As New StreamReader(fn)
                     TextBox1.Text = fin.ReadToEnd
                     fin.Close()
                     SBP2.Text = "File Type: " + System.IO.Path.GetExtension(fn)
                     Me.Text = "Ini Files Manager - " + fn
                     fnam = fn
                     w = False
+                    c = False
                 Else
                     If Ofd1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        ' Same guard as above; it must be set before TextBox1.Text is assigned.
-                        w = True
                         fnam = Ofd1.FileName
                         Dim fin As New StreamReader(Ofd1.FileName)
+                        ' Same guard as above; it must be set before TextBox1.Text is assigned.
+                        w = True
                         TextBox1.Text = fin.ReadToEnd
                         fin.Close()
                         SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Ofd1.FileName)
                         Me.Text = "Ini Files Manager - " + Ofd1.FileName
                         w = False
+                        c = False
                     End If
                 End If
             Case "Save File"
