@@ -119,13 +119,13 @@ Partial Public Class Form1
                 If Sfd1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim i As Integer
 
-                    ' Output mode overwrites the file. PrintLine ends every line, including the
-                    ' last, with a line break.
-                    FileOpen(1, (Sfd1.FileName), OpenMode.Output)
+                    ' The file is overwritten in UTF-8, the encoding Open File reads. Every line,
+                    ' including the last, ends with a line break.
+                    Dim fout As New StreamWriter(Sfd1.FileName)
                     For i = 0 To TextBox1.Lines.Length - 1
-                        PrintLine(1, TextBox1.Lines(i))
+                        fout.Write(TextBox1.Lines(i) + vbCrLf)
                     Next
-                    FileClose(1)
+                    fout.Close()
 
                     Me.Text = "Ini Files Manager - " + Sfd1.FileName
                     fnam = Sfd1.FileName
