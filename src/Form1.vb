@@ -18,22 +18,22 @@ Partial Public Class Form1
     ''' <summary>
     ''' Lowercased search term reused by Find Next.
     ''' </summary>
-    Dim str As String
+    Dim SearchText As String
     ''' <summary>
     ''' Index where Find Next resumes searching.
     ''' </summary>
-    Dim cou As Integer
+    Dim NextSearchIndex As Integer
 
     'Shared Has Been Changed
-    Dim c As Boolean
+    Dim HasBeenChanged As Boolean
 
     'Shared Is Writing
-    Dim w As Boolean
+    Dim IsWriting As Boolean
 
     'Shared FileName
-    Dim fnam As String
+    Dim FileName As String
 
-    Dim see As Integer
+    Dim FindFrom As Integer
 
     <STAThread()> _
     Shared Sub Main()
@@ -57,30 +57,30 @@ Partial Public Class Form1
     ''' Runs one editor command by name. arg is only read by "Open File", as a path that skips the
     ''' dialog.
     ''' </summary>
-    Function DoCommand(ByVal CommandTE As String, Optional ByVal arg As String = "")
-        Select Case CommandTE
+    Function DoCommand(ByVal command As String, Optional ByVal arg As String = "")
+        Select Case command
             Case "New File"
-                If c = False Then
+                If HasBeenChanged = False Then
                     TextBox1.Clear()
-                    c = False
+                    HasBeenChanged = False
                     Me.Text = "Ini Files Manager"
                     SBP2.Text = "File Type: Empty"
                 Else
                     Select Case MsgBox("Do you want to save your file?", MsgBoxStyle.YesNoCancel)
                         Case MsgBoxResult.Yes
                             DoCommand("Save File")
-                            ' c is only cleared if the save dialog was confirmed. Cancelling it
-                            ' leaves the text as it is.
-                            If c = False Then
+                            ' HasBeenChanged is only cleared if the save dialog was confirmed.
+                            ' Cancelling it leaves the text as it is.
+                            If HasBeenChanged = False Then
                                 TextBox1.Clear()
-                                c = False
+                                HasBeenChanged = False
                                 Me.Text = "Ini Files Manager"
                                 SBP2.Text = "File Type: Empty"
                                 Exit Select
                             End If
                         Case MsgBoxResult.No
                             TextBox1.Clear()
-                            c = False
+                            HasBeenChanged = False
                             Me.Text = "Ini Files Manager"
                             SBP2.Text = "File Type: Empty"
                     End Select
@@ -89,33 +89,33 @@ Partial Public Class Form1
                 If arg <> "" Then
                     Dim fn As String = arg
                     Dim fin As New StreamReader(fn)
-                    ' While w is True, TextChanged does not set c, so loading a file does not
-                    ' count as an edit.
-                    w = True
+                    ' While IsWriting is True, TextChanged does not set HasBeenChanged, so loading
+                    ' a file does not count as an edit.
+                    IsWriting = True
                     TextBox1.Text = fin.ReadToEnd
                     fin.Close()
                     SBP2.Text = "File Type: " + System.IO.Path.GetExtension(fn)
                     Me.Text = "Ini Files Manager - " + fn
-                    fnam = fn
-                    w = False
-                    c = False
+                    FileName = fn
+                    IsWriting = False
+                    HasBeenChanged = False
                 Else
                     If Ofd1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        fnam = Ofd1.FileName
+                        FileName = Ofd1.FileName
                         Dim fin As New StreamReader(Ofd1.FileName)
                         ' Same guard as above; it must be set before TextBox1.Text is assigned.
-                        w = True
+                        IsWriting = True
                         TextBox1.Text = fin.ReadToEnd
                         fin.Close()
                         SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Ofd1.FileName)
                         Me.Text = "Ini Files Manager - " + Ofd1.FileName
-                        w = False
-                        c = False
+                        IsWriting = False
+                        HasBeenChanged = False
                     End If
                 End If
             Case "Save File"
                 ' Every save shows the dialog, pre-filled with the last opened or saved name.
-                Sfd1.FileName = fnam
+                Sfd1.FileName = FileName
                 If Sfd1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim i As Integer
 
@@ -128,10 +128,10 @@ Partial Public Class Form1
                     fout.Close()
 
                     Me.Text = "Ini Files Manager - " + Sfd1.FileName
-                    fnam = Sfd1.FileName
+                    FileName = Sfd1.FileName
                     SBP2.Text = "File Type: " + System.IO.Path.GetExtension(Sfd1.FileName)
-                    w = False
-                    c = False
+                    IsWriting = False
+                    HasBeenChanged = False
                 End If
             Case "Add Root"
                 Dim ert As String = InputBox("Insert a Root Name (without ""["" and ""]"")", "Insert Root")
@@ -164,26 +164,26 @@ Partial Public Class Form1
                 End If
             Case "Find"
                 Dim ert As String = InputBox("Insert text you want to find", "Find")
-                Dim bubs As String
+                Dim lowerText As String
                 Dim start As Integer
                 If ert <> "" Then
-                    str = ert.ToLower
-                    bubs = TextBox1.Text
-                    bubs = bubs.ToLower
+                    SearchText = ert.ToLower
+                    lowerText = TextBox1.Text
+                    lowerText = lowerText.ToLower
 
                     ' With nothing selected, IndexOf("") gives 0 and the search starts at the top.
                     ' Otherwise this is the first occurrence of the selected text, not the caret
                     ' position.
-                    see = TextBox1.Text.IndexOf(TextBox1.SelectedText)
-                    ' ToLower maps character by character, so indexes found in bubs line up with
-                    ' TextBox1.Text for the Select call.
-                    start = bubs.IndexOf(ert.ToLower, see)
+                    FindFrom = TextBox1.Text.IndexOf(TextBox1.SelectedText)
+                    ' ToLower maps character by character, so indexes found in lowerText line up
+                    ' with TextBox1.Text for the Select call.
+                    start = lowerText.IndexOf(ert.ToLower, FindFrom)
                     If start <> -1 Then
                         TextBox1.Select(start, ert.Length)
                         ' Find Next resumes one character past the start of this match. For
                         ' example, a match at 10 makes the next search start at 11, so overlapping
                         ' matches are found too.
-                        cou = start + 1
+                        NextSearchIndex = start + 1
                         ' Find Next is enabled only after a successful Find.
                         MenuItem15.Enabled = True
                     Else
@@ -230,12 +230,12 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Matches the ";" shown in SBP3 at startup.
         CSign = ";"
-        Dim tta() As String = System.Environment.GetCommandLineArgs
+        Dim args() As String = System.Environment.GetCommandLineArgs
         ' Element 0 is the program path, so a length of 1 means no argument. Only the first
         ' argument is used, and only if that file exists.
-        If tta.Length <> 1 Then
-            If System.IO.File.Exists(tta(1)) = True Then
-                DoCommand("Open File", tta(1))
+        If args.Length <> 1 Then
+            If System.IO.File.Exists(args(1)) = True Then
+                DoCommand("Open File", args(1))
             End If
         End If
     End Sub
@@ -245,19 +245,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
-        Dim bubs As String
-        bubs = TextBox1.Text
-        bubs = bubs.ToLower
+        Dim lowerText As String
+        lowerText = TextBox1.Text
+        lowerText = lowerText.ToLower
         Try
             ' When no further match exists, IndexOf gives -1 and Select throws. The catch then
             ' falls back to the first occurrence of the current selection.
-            cou = bubs.IndexOf(str, cou)
-            TextBox1.Select(cou, str.Length)
-            cou = cou + 1
+            NextSearchIndex = lowerText.IndexOf(SearchText, NextSearchIndex)
+            TextBox1.Select(NextSearchIndex, SearchText.Length)
+            NextSearchIndex = NextSearchIndex + 1
         Catch
-            cou = TextBox1.Text.IndexOf(TextBox1.SelectedText)
-            TextBox1.Select(cou, str.Length)
-            cou = cou + 1
+            NextSearchIndex = TextBox1.Text.IndexOf(TextBox1.SelectedText)
+            TextBox1.Select(NextSearchIndex, SearchText.Length)
+            NextSearchIndex = NextSearchIndex + 1
         End Try
     End Sub
 
@@ -267,9 +267,9 @@ Partial Public Class Form1
 
 
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        If w = False Then
-            If c = False Then
-                c = True
+        If IsWriting = False Then
+            If HasBeenChanged = False Then
+                HasBeenChanged = True
             End If
         End If
     End Sub
