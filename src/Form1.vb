@@ -54,10 +54,10 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Runs one editor command by name. arg is only read by "Open File", as a path that skips the
-    ''' dialog.
+    ''' Runs one editor command by name. filePath is only read by "Open File", as a path that
+    ''' skips the dialog.
     ''' </summary>
-    Function DoCommand(ByVal command As String, Optional ByVal arg As String = "")
+    Function DoCommand(ByVal command As String, Optional ByVal filePath As String = "")
         Select Case command
             Case "New File"
                 If HasBeenChanged = False Then
@@ -86,17 +86,16 @@ Partial Public Class Form1
                     End Select
                 End If
             Case "Open File"
-                If arg <> "" Then
-                    Dim fn As String = arg
-                    Dim fin As New StreamReader(fn)
+                If filePath <> "" Then
+                    Dim fin As New StreamReader(filePath)
                     ' While IsWriting is True, TextChanged does not set HasBeenChanged, so loading
                     ' a file does not count as an edit.
                     IsWriting = True
                     TextBox1.Text = fin.ReadToEnd
                     fin.Close()
-                    SBP2.Text = "File Type: " + System.IO.Path.GetExtension(fn)
-                    Me.Text = "Ini Files Manager - " + fn
-                    FileName = fn
+                    SBP2.Text = "File Type: " + System.IO.Path.GetExtension(filePath)
+                    Me.Text = "Ini Files Manager - " + filePath
+                    FileName = filePath
                     IsWriting = False
                     HasBeenChanged = False
                 Else
@@ -134,40 +133,40 @@ Partial Public Class Form1
                     HasBeenChanged = False
                 End If
             Case "Add Root"
-                Dim ert As String = InputBox("Insert a Root Name (without ""["" and ""]"")", "Insert Root")
-                If ert <> "" Then
-                    TextBox1.SelectedText = "[" + ert + "]" + vbLf
+                Dim rootName As String = InputBox("Insert a Root Name (without ""["" and ""]"")", "Insert Root")
+                If rootName <> "" Then
+                    TextBox1.SelectedText = "[" + rootName + "]" + vbLf
                 Else
                     MsgBox("You must insert a String")
                 End If
             Case "Add Value"
-                Dim ert As String = InputBox("Insert a Value Name", "Insert Value Name")
-                If ert <> "" Then
-                    Dim ety As String = InputBox("Insert Value", "Insert Value")
-                    TextBox1.SelectedText = ert + "=" + ety + vbLf
+                Dim valueName As String = InputBox("Insert a Value Name", "Insert Value Name")
+                If valueName <> "" Then
+                    Dim value As String = InputBox("Insert Value", "Insert Value")
+                    TextBox1.SelectedText = valueName + "=" + value + vbLf
                 Else
                     If MsgBox("Do you want to insert only a value?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         TextBox1.SelectedText = InputBox("Insert Value", "Insert Value") + vbLf
                     End If
                 End If
             Case "Add Comment"
-                Dim ert As String = InputBox("Insert a Comment (Whithout: """ + CSign + """)", "Insert Comment")
+                Dim comment As String = InputBox("Insert a Comment (Whithout: """ + CSign + """)", "Insert Comment")
                 ' InputBox returns "" on Cancel, so the sign alone is still inserted.
-                TextBox1.SelectedText = CSign + ert + vbLf
+                TextBox1.SelectedText = CSign + comment + vbLf
             Case "Set Sign"
-                Dim ert As String = InputBox("Insert the Comment Sign", "Set Comment Sign")
-                If ert <> "" Then
-                    CSign = ert
+                Dim sign As String = InputBox("Insert the Comment Sign", "Set Comment Sign")
+                If sign <> "" Then
+                    CSign = sign
                     SBP3.Text = "Comm Sign: " + """" + CSign + """"
                 Else
                     MsgBox("You must insert a sign")
                 End If
             Case "Find"
-                Dim ert As String = InputBox("Insert text you want to find", "Find")
+                Dim findText As String = InputBox("Insert text you want to find", "Find")
                 Dim lowerText As String
                 Dim start As Integer
-                If ert <> "" Then
-                    SearchText = ert.ToLower
+                If findText <> "" Then
+                    SearchText = findText.ToLower
                     lowerText = TextBox1.Text
                     lowerText = lowerText.ToLower
 
@@ -177,9 +176,9 @@ Partial Public Class Form1
                     FindFrom = TextBox1.Text.IndexOf(TextBox1.SelectedText)
                     ' ToLower maps character by character, so indexes found in lowerText line up
                     ' with TextBox1.Text for the Select call.
-                    start = lowerText.IndexOf(ert.ToLower, FindFrom)
+                    start = lowerText.IndexOf(findText.ToLower, FindFrom)
                     If start <> -1 Then
-                        TextBox1.Select(start, ert.Length)
+                        TextBox1.Select(start, findText.Length)
                         ' Find Next resumes one character past the start of this match. For
                         ' example, a match at 10 makes the next search start at 11, so overlapping
                         ' matches are found too.
@@ -187,7 +186,7 @@ Partial Public Class Form1
                         ' Find Next is enabled only after a successful Find.
                         MenuItem15.Enabled = True
                     Else
-                        MsgBox("Cannot find: " + ert)
+                        MsgBox("Cannot find: " + findText)
                         MenuItem15.Enabled = False
                     End If
                 End If
