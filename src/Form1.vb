@@ -57,7 +57,7 @@ Partial Public Class Form1
     ''' Runs one editor command by name. filePath is only read by "Open File", as a path that
     ''' skips the dialog.
     ''' </summary>
-    Function DoCommand(ByVal command As String, Optional ByVal filePath As String = "")
+    Sub DoCommand(ByVal command As String, Optional ByVal filePath As String = "")
         Select Case command
             Case "New File"
                 If HasBeenChanged = False Then
@@ -196,7 +196,7 @@ Partial Public Class Form1
                 End If
         End Select
 
-    End Function
+    End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         DoCommand("New File")
